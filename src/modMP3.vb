@@ -9,6 +9,7 @@ Friend Class modMP3
     Implements IDisposable 'This prevents some of the common memory leaks
     Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpszCommand As String, ByVal lpszReturnString As String, ByVal cchReturn As Integer, ByVal hwndCallback As Integer) As Integer
     'This API Is used For most of the commands
+    'Commands with no reply pass "" as the buffer: Mono throws on a Declare's String left Nothing
     Private temp As String
     'Other variables
 
@@ -32,15 +33,15 @@ Friend Class modMP3
         '"MPEGVideo" as the sound type
         '=================================================
         'Open the file
-        mciSendString("open " & Cmd & " type MPEGVideo alias " & Name, Nothing, 0, 0)
+        mciSendString("open " & Cmd & " type MPEGVideo alias " & Name, "", 0, 0)
         '=================================================
         'Set the time format to seconds
-        mciSendString("set " & Cmd & " time format seconds", Nothing, 0, 0)
+        mciSendString("set " & Cmd & " time format seconds", "", 0, 0)
         '=================================================
         CurrentSong = Name
         '=================================================
         'Play
-        mciSendString("play " & Name, Nothing, 0, 0)
+        mciSendString("play " & Name, "", 0, 0)
         Playing = True
         Paused = False
         '=================================================
@@ -52,10 +53,10 @@ Friend Class modMP3
     ''' </summary>
     Public Sub _Stop(ByVal [File] As String, ByVal name As String)
 
-        mciSendString("stop " & name, Nothing, 0, 0)
+        mciSendString("stop " & name, "", 0, 0)
         '=================================================
         'Close to Free the memory from the MCI Control
-        mciSendString("close " & name, Nothing, 0, 0)
+        mciSendString("close " & name, "", 0, 0)
         Playing = False
         Paused = False
         '=================================================
@@ -69,11 +70,11 @@ Friend Class modMP3
         '=================================================
         'Handles both Pause and Resume with one function
         If Not WasPlaying Then
-            mciSendString("resume " & name, Nothing, 0, 0)
+            mciSendString("resume " & name, "", 0, 0)
             Playing = True
             Paused = False
         Else
-            mciSendString("pause " & name, Nothing, 0, 0)
+            mciSendString("pause " & name, "", 0, 0)
             Playing = False
             Paused = True
         End If
@@ -101,9 +102,9 @@ Friend Class modMP3
         ' disposedValue makes any later Dispose call do nothing.
         If Not Me.disposedValue Then
             If disposing Then
-                mciSendString("close " & CurrentSong, Nothing, 0, 0)
+                mciSendString("close " & CurrentSong, "", 0, 0)
             End If
-            mciSendString("close " & CurrentSong, Nothing, 0, 0)
+            mciSendString("close " & CurrentSong, "", 0, 0)
         End If
         Me.disposedValue = True
     End Sub
