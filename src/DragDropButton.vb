@@ -77,7 +77,7 @@ Public Class DragDropButton
 
     Private Sub DragDropButton_DragDrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) _
             Handles Me.DragDrop
-        Dim Data As Object = e.Data.GetData("FileNameW")
+        Dim Data As Object = e.Data.GetData(DataFormats.FileDrop)
         Dim FFN As String = Data(0)
         ' This keeps the last path segment, so "C:\a\b.wav" becomes "b.wav".
         Dim SFN As String = FFN.Split("\").GetValue(FFN.Split("\").Length - 1)
@@ -102,7 +102,7 @@ Public Class DragDropButton
     Private Sub DragDropButton_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) _
             Handles Me.DragEnter
         Dim Data As IDataObject = e.Data
-        Dim DataS As Object = Data.GetData("FileNameW")
+        Dim DataS As Object = Data.GetData(DataFormats.FileDrop)
         Dim DataF As String = DataS(0)
         ' The match looks anywhere in the path, not only at the extension.
         If DataF.ToLower.Contains(".wav") = True Or
