@@ -5,8 +5,4 @@ Public NotInheritable Class AboutBox1
         Me.LabelProductName.Text = My.Application.Info.ProductName
         Me.LabelVersion.Text = "Version " & My.Application.Info.Version.ToString
     End Sub
-
-    Private Sub OKButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OKButton.Click
-        Me.Close()
-    End Sub
 End Class
