@@ -30,6 +30,14 @@ Friend Module Ui
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
+    ''' <summary>Runs a test on its own thread with the window shown, as the program starts it.</summary>
+    Sub OnShownBoard(ByVal body As Action(Of SuperSoundboard.frmSoundBoard))
+        OnOwnThread(Sub()
+                        SuperSoundboard.My.Forms.frmSoundBoard.Show()
+                        body(SuperSoundboard.My.Forms.frmSoundBoard)
+                    End Sub)
+    End Sub
+
     ''' <summary>Calls a control's protected On... method, as Windows Forms does for a user's input.</summary>
     Sub Raise(ByVal target As Control, ByVal handler As String, ByVal args As EventArgs)
         target.GetType.GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {args})
