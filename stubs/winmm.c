@@ -118,7 +118,7 @@ static int open_device(char **words, int n)
     for (int i = 2; i + 1 < n; i++)
         if (!strcmp(words[i], "alias"))
             alias = words[i + 1];
-    if (n < 2 || !alias || strlen(alias) >= sizeof d->alias)
+    if (!alias || strlen(alias) >= sizeof d->alias)
         return MCIERR_UNRECOGNIZED_COMMAND;
     if (find(alias))
         return MCIERR_DEVICE_OPEN;
