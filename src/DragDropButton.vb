@@ -103,13 +103,13 @@ Public Class DragDropButton
             Handles Me.DragEnter
         Dim Data As IDataObject = e.Data
         Dim DataS As Object = Data.GetData(DataFormats.FileDrop)
-        Dim DataF As String = DataS(0)
-        ' The match looks anywhere in the path, not only at the extension.
-        If DataF.ToLower.Contains(".wav") = True Or
-           DataF.ToLower.Contains(".mp3") = True Or
-           DataF.ToLower.Contains(".ogg") = True Or
-           DataF.ToLower.Contains(".m4a") = True Or
-           DataF.ToLower.Contains(".mp4") = True Then
+        ' Text or other data that holds no file gives no path, and is refused.
+        Dim DataF As String = If(DataS Is Nothing, "", DataS(0))
+        If DataF.ToLower.EndsWith(".wav") = True Or
+           DataF.ToLower.EndsWith(".mp3") = True Or
+           DataF.ToLower.EndsWith(".ogg") = True Or
+           DataF.ToLower.EndsWith(".m4a") = True Or
+           DataF.ToLower.EndsWith(".mp4") = True Then
             e.Effect = DragDropEffects.Move
         Else
             e.Effect = DragDropEffects.None
@@ -149,6 +149,7 @@ Public Class DragDropButton
         Player._Play(Me.SoundFile, Me._SFN)
         Me.mniPause.Checked = False
         Player.Playing = True
+        Me.tmrPos.Start()
     End Sub
 
     Private Sub mniStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _

@@ -37,6 +37,9 @@ Public Class JobTests
                 Raise(button, "OnDragEnter", entering)
                 Assert.Equal(If(path.EndsWith(".txt"), DragDropEffects.None, DragDropEffects.Move), entering.Effect)
             Next
+            Dim text = New DragEventArgs(New DataObject(DataFormats.Text, "drum.wav"), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+            Raise(button, "OnDragEnter", text)
+            Assert.Equal(DragDropEffects.None, text.Effect)
             Dim said = Answering(Sub() Raise(button, "OnDragDrop", drag("/a/drum.wav")), "a~b", "my drum")
             Assert.Equal({"Name sound file:", "Invalid Character '~'", "Name sound file:"}, said)
             Assert.Equal("my drum", button.Text)
@@ -100,6 +103,8 @@ Public Class JobTests
             Assert.Equal("playing", Mode("short"))
             Assert.True(WaitFor(Function() Not button.tmrPos.Enabled))
             Assert.Equal("", Mode("short"))
+            button.mniPlay.PerformClick()
+            Assert.True(WaitFor(Function() Mode("short") = ""))
         End Sub)
     End Sub
 
