@@ -12,7 +12,7 @@ Public Class frmSoundBoard
     ''' </summary>
     Private Const LEVEL_MAX As String = "&HFFFF"
     Private Vol As Long
-    Public Declare Auto Function waveOutSetVolume Lib "winmm.dll" (ByVal uDeviceID As Integer, ByVal dwVolume As Long) As Long
+    Public Declare Auto Function waveOutSetVolume Lib "winmm.dll" (ByVal uDeviceID As Integer, ByVal dwVolume As UInteger) As Integer
     Declare Function waveOutGetVolume Lib "winmm.dll" (ByVal hwo As IntPtr, ByRef dwVolume As UInteger) As Integer
 
     Protected Overrides ReadOnly Property CreateParams() As CreateParams

@@ -201,9 +201,9 @@ int mciSendStringA(const char *lpszCommand, char *lpszReturnString, int cchRetur
     return result;
 }
 
-long long waveOutSetVolume(int uDeviceID, long long dwVolume)
+int waveOutSetVolume(int uDeviceID, unsigned int dwVolume)
 {
-    wave_volume = (unsigned int)dwVolume;
+    wave_volume = dwVolume;
     fprintf(stderr, "winmm: waveOutSetVolume %d %08X -> 0\n", uDeviceID, wave_volume);
     return 0;
 }
