@@ -7,10 +7,9 @@ Public Class frmSoundBoard
     Private MouseDownX As Integer
     Private MouseDownY As Integer
     ''' <summary>
-    ''' Kept as a string; comparisons and divisions convert it to the number 65535, the maximum of
-    ''' one 16-bit channel.
+    ''' 65535, the maximum of one 16-bit channel.
     ''' </summary>
-    Private Const LEVEL_MAX As String = "&HFFFF"
+    Private Const LEVEL_MAX As Integer = &HFFFF
     Private Vol As Long
     Public Declare Auto Function waveOutSetVolume Lib "winmm.dll" (ByVal uDeviceID As Integer, ByVal dwVolume As UInteger) As Integer
     Declare Function waveOutGetVolume Lib "winmm.dll" (ByVal hwo As IntPtr, ByRef dwVolume As UInteger) As Integer
@@ -119,7 +118,7 @@ Public Class frmSoundBoard
 
     Public Function VolumeToPercent(ByVal lngVolume As Long) As Integer
 
-        If lngVolume > 65535 Then lngVolume = 65535
+        If lngVolume > LEVEL_MAX Then lngVolume = LEVEL_MAX
         If lngVolume < 0 Then lngVolume = 0
         ' Truncation loses a step on the round trip: 32767 / 65535 * 100 = 49.99, so 50% reads
         ' back as 49.
