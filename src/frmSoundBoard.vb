@@ -147,7 +147,7 @@ Public Class frmSoundBoard
 
         ' The Long literal keeps the multiply from overflowing Integer, and the mask keeps a
         ' negative LoWord out of the high word. Example: 32767 and 32767 give &H7FFF7FFF.
-        Return CLng(HiWord * &H10000&) Or (LoWord And &HFFFF&)
+        Return (HiWord * &H10000&) Or (LoWord And &HFFFF&)
 
     End Function
 End Class
