@@ -10,8 +10,6 @@ Friend Class modMP3
     Private Declare Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpszCommand As String, ByVal lpszReturnString As String, ByVal cchReturn As Integer, ByVal hwndCallback As Integer) As Integer
     'This API Is used For most of the commands
     'Commands with no reply pass "" as the buffer: Mono throws on a Declare's String left Nothing
-    Private temp As String
-    'Other variables
 
     Public CurrentSong As String
 
@@ -90,7 +88,7 @@ Friend Class modMP3
             ' 127-character buffer. The returned string keeps the padding after that word, so
             ' compare only after trimming.
             ReturnString = Space(127)
-            temp = mciSendString("status " & name & " mode", ReturnString, 128, 0)
+            mciSendString("status " & name & " mode", ReturnString, 128, 0)
             Return ReturnString
         Catch Err
         End Try
